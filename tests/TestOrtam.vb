@@ -20,4 +20,18 @@ Module TestOrtam
     Public Function YeniSunucu() As DiaSunucu
         Return YeniSunucu("")
     End Function
+
+    ''' <summary>
+    ''' A fresh stand-in, saved in the settings as the DIA dialog saves it.
+    ''' </summary>
+    Public Function AyarliSunucu() As DiaSunucu
+        Dim adres As String = Nothing
+        Dim sunucu = YeniSunucu(adres)
+        OBVAVOSettings.DiaSunucu = adres
+        OBVAVOSettings.DiaUser = "demo"
+        OBVAVOSettings.DiaPassword = "demo123"
+        OBVAVOSettings.DiaApikey = "demo-apikey"
+        OBVAVOSettings.MASTER_CODE = "00000001"
+        Return sunucu
+    End Function
 End Module
