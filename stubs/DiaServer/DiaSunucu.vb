@@ -56,17 +56,16 @@ Public Class DiaSunucu
         If yol = "/api/v3/sis/json" AndAlso servis.Name = "login" Then Return Giris(p)
         If yol <> "/api/v3/scf/json" Then Return Hata(404, "Bilinmeyen adres: " & yol)
         If Not _oturumlar.Contains(p.Value(Of String)("session_id")) Then Return Hata(401, "Oturum geçersiz")
-        Dim firma = _veri("firmalar").FirstOrDefault(Function(f) f.Value(Of String)("firma_kodu") = p.Value(Of String)("firma_kodu"))
-        If firma Is Nothing Then Return Hata(404, "Firma bulunamadı: " & p.Value(Of String)("firma_kodu"))
-        If Not firma("donemler").Any(Function(d) d.ToString = p.Value(Of String)("donem_kodu")) Then
-            Return Hata(404, "Dönem bulunamadı: " & p.Value(Of String)("donem_kodu"))
-        End If
+        Dim firmaKodu = p.Value(Of String)("firma_kodu"), donemKodu = p.Value(Of String)("donem_kodu")
+        Dim firma = _veri("firmalar").FirstOrDefault(Function(f) f.Value(Of String)("firma_kodu") = firmaKodu)
+        If firma Is Nothing Then Return Hata(404, "Firma bulunamadı: " & firmaKodu)
+        If Not firma("donemler").Any(Function(d) d.ToString = donemKodu) Then Return Hata(404, "Dönem bulunamadı: " & donemKodu)
         Select Case servis.Name
             Case "scf_carikart_listele"
                 Return Listele(_veri("cariler"), p)
             Case "scf_fatura_listele"
-                Return Listele(Faturalar.Where(Function(f) f.Value(Of String)("firma_kodu") = p.Value(Of String)("firma_kodu") AndAlso
-                                                           f.Value(Of String)("donem_kodu") = p.Value(Of String)("donem_kodu")), p)
+                Return Listele(Faturalar.Where(Function(f) f.Value(Of String)("firma_kodu") = firmaKodu AndAlso
+                                                           f.Value(Of String)("donem_kodu") = donemKodu), p)
             Case "scf_fatura_ekle"
                 Return FaturaEkle(p)
         End Select
