@@ -49,10 +49,13 @@ Public Class DiaUserForm
 
     Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click
         Dim getCariRes = DiaClass.Class1.GetCariKartlari("P01095", OBVAVOSettings.DiaFirmaNo, OBVAVOSettings.DiaDonemNo)
-        ' The reply may carry an "ok-->" prefix ahead of the JSON array; it is removed so
-        ' JArray.Parse sees only the array, and a reply without it is parsed as is.
+        ' A successful reply carries an "ok-->" prefix ahead of the JSON array; it is removed so
+        ' JArray.Parse sees only the array. A reply without it is an error and is shown as the message.
         If (getCariRes.IndexOf("ok-->") > -1) Then
             getCariRes = getCariRes.Replace("ok-->", "")
+        Else
+            MessageBox.Show("DiaMesaj-->" + getCariRes)
+            Exit Sub
         End If
         Dim job = JArray.Parse(getCariRes)
         For Each obj As JObject In job

@@ -28,8 +28,8 @@ Public Class XLSReader
 
     Public Sub DataOku(table As DataTable)
         _list = New List(Of KooperatifBirligiRow)
-        ' Fewer than eight rows means no data below the header block, so the list is left empty.
-        If table.Rows.Count < 8 Then Exit Sub
+        ' Fewer than seven rows means no data below the header block, so the list is left empty.
+        If table.Rows.Count < 7 Then Exit Sub
         Dim itemcount As Integer = 0
         Dim totalcount As Integer = 0
         Dim counter As Integer = 0
@@ -77,9 +77,9 @@ Public Class XLSReader
             row.ARP_DEF = ""
             row.Aktar = False
             ' The customer lookup is by national ID. A leading "ok-->" marks a successful reply
-            ' and is stripped before JSON parsing.
+            ' and is stripped before JSON parsing; any other reply is an error and matches none.
             Dim lststr As String = Class1.GetCariKartlari(table.Rows(r).Item(6), OBVAVOSettings.DiaFirmaNo, OBVAVOSettings.DiaDonemNo)
-            If lststr.IndexOf("ok-->") > -1 Then lststr = lststr.Replace("ok-->", "")
+            If lststr.IndexOf("ok-->") > -1 Then lststr = lststr.Replace("ok-->", "") Else lststr = "[]"
             Dim cariList As JArray = JArray.Parse(lststr)
             ' If several accounts match, the last one wins. With no match, ARP_CODE stays empty
             ' and the row is not selected.

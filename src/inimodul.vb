@@ -26,7 +26,10 @@ Module inimodul
 
         Try
             Dim lngTemp As String = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
-        Catch
+            ' Zero means the value was not written.
+            If lngTemp = "0" Then MsgBox("Ayar yazılamadı: " & iKeyName & " (" & iFileName & ")")
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 

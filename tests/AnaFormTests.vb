@@ -21,6 +21,13 @@ Public Class AnaFormTests
             Assert.Equal("Aktarılabilir: 2", form.Controls("lblAktarilabilir").Text)
             Assert.Equal("Cari bulunamayan: 1", form.Controls("lblCariYok").Text)
         End Using
+        Dim yediSatir = AnaForm.ExcelOku(Dosya)
+        While yediSatir.Rows.Count > 7
+            yediSatir.Rows.RemoveAt(7)
+        End While
+        Dim okuyucu As New XLSReader
+        okuyucu.DataOku(yediSatir)
+        Assert.Equal(1, okuyucu.AllowedRowsCount)
     End Sub
 
     <Fact>
@@ -32,6 +39,14 @@ Public Class AnaFormTests
             OBVAVOSettings.DiaPassword = "yanlis"
             Assert.StartsWith("DiaMesaj-->", form.DosyaOku(Dosya))
             Assert.Null(Grid(form).DataSource)
+            OBVAVOSettings.DiaPassword = "demo123"
+            OBVAVOSettings.DiaFirmaNo = "9"
+            Try
+                Assert.Equal("", form.DosyaOku(Dosya))
+                Assert.Equal("Cari bulunamayan: 3", form.Controls("lblCariYok").Text)
+            Finally
+                OBVAVOSettings.DiaFirmaNo = "1"
+            End Try
         End Using
     End Sub
 
