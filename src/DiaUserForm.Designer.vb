@@ -32,8 +32,8 @@ Partial Class DiaUserForm
         Me.label3 = New System.Windows.Forms.Label()
         Me.label2 = New System.Windows.Forms.Label()
         Me.label1 = New System.Windows.Forms.Label()
-        Me.SimpleButton1 = New DevExpress.XtraEditors.SimpleButton()
-        Me.SimpleButton2 = New DevExpress.XtraEditors.SimpleButton()
+        Me.btnBaglan = New DevExpress.XtraEditors.SimpleButton()
+        Me.btnCariGetir = New DevExpress.XtraEditors.SimpleButton()
         Me.txt_apikey = New System.Windows.Forms.TextBox()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.txt_birimkod = New DevExpress.XtraEditors.TextEdit()
@@ -136,22 +136,22 @@ Partial Class DiaUserForm
         Me.label1.TabIndex = 30
         Me.label1.Text = "Şirket Kodu/Sunucu"
         '
-        'SimpleButton1
+        'btnBaglan
         '
-        Me.SimpleButton1.Location = New System.Drawing.Point(165, 142)
-        Me.SimpleButton1.Name = "SimpleButton1"
-        Me.SimpleButton1.Size = New System.Drawing.Size(135, 30)
-        Me.SimpleButton1.TabIndex = 37
-        Me.SimpleButton1.Text = "Bağlan"
+        Me.btnBaglan.Location = New System.Drawing.Point(165, 142)
+        Me.btnBaglan.Name = "btnBaglan"
+        Me.btnBaglan.Size = New System.Drawing.Size(135, 30)
+        Me.btnBaglan.TabIndex = 37
+        Me.btnBaglan.Text = "Bağlan"
         '
-        'SimpleButton2
+        'btnCariGetir
         '
-        Me.SimpleButton2.Location = New System.Drawing.Point(442, 163)
-        Me.SimpleButton2.Name = "SimpleButton2"
-        Me.SimpleButton2.Size = New System.Drawing.Size(135, 30)
-        Me.SimpleButton2.TabIndex = 42
-        Me.SimpleButton2.Text = "CAri Getir"
-        Me.SimpleButton2.Visible = False
+        Me.btnCariGetir.Location = New System.Drawing.Point(442, 163)
+        Me.btnCariGetir.Name = "btnCariGetir"
+        Me.btnCariGetir.Size = New System.Drawing.Size(135, 30)
+        Me.btnCariGetir.TabIndex = 42
+        Me.btnCariGetir.Text = "CAri Getir"
+        Me.btnCariGetir.Visible = False
         '
         'txt_apikey
         '
@@ -260,8 +260,8 @@ Partial Class DiaUserForm
         Me.Controls.Add(Me.LabelControl1)
         Me.Controls.Add(Me.txt_apikey)
         Me.Controls.Add(Me.Label4)
-        Me.Controls.Add(Me.SimpleButton2)
-        Me.Controls.Add(Me.SimpleButton1)
+        Me.Controls.Add(Me.btnCariGetir)
+        Me.Controls.Add(Me.btnBaglan)
         Me.Controls.Add(Me.pictureBox1)
         Me.Controls.Add(Me.txt_Sifre)
         Me.Controls.Add(Me.txt_KullaniciKodu)
@@ -296,8 +296,8 @@ Partial Class DiaUserForm
     Private WithEvents label3 As Label
     Private WithEvents label2 As Label
     Private WithEvents label1 As Label
-    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
-    Friend WithEvents SimpleButton2 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnBaglan As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnCariGetir As DevExpress.XtraEditors.SimpleButton
     Private WithEvents txt_apikey As TextBox
     Private WithEvents Label4 As Label
     Friend WithEvents txt_birimkod As DevExpress.XtraEditors.TextEdit

@@ -17,7 +17,7 @@ Public Class DiaUserForm
         txt_kdv.Text = OBVAVOSettings.DiaKdv
     End Sub
 
-    Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
+    Private Sub btnBaglan_Click(sender As Object, e As EventArgs) Handles btnBaglan.Click
         Dim getLoginRes = DiaClass.Class1.Baglan(txt_apikey.Text,
                                           txt_KullaniciKodu.Text,
                                           txt_Sifre.Text,
@@ -47,7 +47,7 @@ Public Class DiaUserForm
         Me.Close()
     End Sub
 
-    Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click
+    Private Sub btnCariGetir_Click(sender As Object, e As EventArgs) Handles btnCariGetir.Click
         Dim getCariRes = DiaClass.Class1.GetCariKartlari("P01095", OBVAVOSettings.DiaFirmaNo, OBVAVOSettings.DiaDonemNo)
         ' A successful reply carries an "ok-->" prefix ahead of the JSON array; it is removed so
         ' JArray.Parse sees only the array. A reply without it is an error and is shown as the message.
