@@ -13,7 +13,7 @@ Public Class OBVAVOSettings
     ''' The file sits beside the executable, so the program folder must be writable. If it is not,
     ''' File.Create in Check throws on the first access of any property.
     ''' </summary>
-    Private Shared _filePath As String = Application.StartupPath & "\kbbsettings.ini"
+    Private Shared _filePath As String = Application.StartupPath & "\" & _fileName
 
     Public Shared Property MASTER_CODE As String
         Get

@@ -10,10 +10,9 @@ Module inimodul
             ' terminating null.
             Dim strTemp As New StringBuilder(1024)
             Dim strDefault As String = ""
-            Dim lngTemp As Integer
 
             ' A missing section, key or file yields the empty default.
-            lngTemp = GetPrivateProfileString(iSection, iKeyName, strDefault, strTemp, strTemp.Capacity, iFileName)
+            GetPrivateProfileString(iSection, iKeyName, strDefault, strTemp, strTemp.Capacity, iFileName)
             Return strTemp.ToString()
         Catch ex As Exception
             ' Nothing is returned only after an exception, so callers must handle both Nothing and
@@ -25,9 +24,8 @@ Module inimodul
     Public Sub WriteINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iNewString As String, ByVal iFileName As String)
 
         Try
-            Dim lngTemp As String = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
             ' Zero means the value was not written.
-            If lngTemp = "0" Then MsgBox("Ayar yazılamadı: " & iKeyName & " (" & iFileName & ")")
+            If WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName) = 0 Then MsgBox("Ayar yazılamadı: " & iKeyName & " (" & iFileName & ")")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
