@@ -30,7 +30,6 @@ Public Class XLSReader
         _list = New List(Of KooperatifBirligiRow)
         ' Fewer than seven rows means no data below the header block, so the list is left empty.
         If table.Rows.Count < 7 Then Exit Sub
-        Dim itemcount As Integer = 0
         Dim totalcount As Integer = 0
         Dim counter As Integer = 0
 
@@ -110,10 +109,10 @@ Public Class XLSReader
     End Function
 
     ''' <summary>
-    ''' index is a Sira value. First throws if no row has it.
+    ''' First throws if no row has this Sira value.
     ''' </summary>
-    Public Sub SetAktar(value As Boolean, index As Integer)
-        _list.Where(Function(x) x.Sira = index).First.Aktar = value
+    Public Sub SetAktar(value As Boolean, sira As Integer)
+        _list.Where(Function(x) x.Sira = sira).First.Aktar = value
     End Sub
 
     ''' <summary>
