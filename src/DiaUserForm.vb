@@ -57,8 +57,8 @@ Public Class DiaUserForm
             MessageBox.Show("DiaMesaj-->" + getCariRes)
             Exit Sub
         End If
-        Dim job = JArray.Parse(getCariRes)
-        For Each obj As JObject In job
+        Dim cariList = JArray.Parse(getCariRes)
+        For Each obj As JObject In cariList
             MsgBox(obj.SelectToken("carikartkodu").ToString +
              "--" +
              obj.SelectToken("unvan").ToString)

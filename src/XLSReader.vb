@@ -147,7 +147,7 @@ Public Class XLSReader
         ' The time is read once, so every invoice in this run carries the same time.
         Dim nowtime As String = Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & ":" & Format(Date.Now.Second, "00")
 
-        Dim belgeno2sablon As String = ""
+        Dim faturasablon As String = ""
         ' Only selected rows with a matched customer code are posted.
         For Each row In _list
             If Not row.Aktar Then Continue For
@@ -156,7 +156,7 @@ Public Class XLSReader
             ' milliseconds.
             Dim fisnumara As String = Now.Year & Format(Date.Now.Month, "00") & Format(Date.Now.Day, "00") & Format(Date.Now.Hour, "00") & Format(Date.Now.Minute, "00") & Format(Date.Now.Millisecond, "000")
 
-            belgeno2sablon = "{'scf_fatura_ekle' : 
+            faturasablon = "{'scf_fatura_ekle' : 
                                     {'session_id': 'session_id_',
                                      'firma_kodu': firmano_str_,
                                      'donem_kodu': donemno_str_,
@@ -222,7 +222,7 @@ Public Class XLSReader
 
             ' Placeholders are replaced by plain text substitution. Each one ends in "_", apart
             ' from the payment plan one, so the field names that match it are left untouched.
-            json_data = belgeno2sablon
+            json_data = faturasablon
 
             Dim belgeno2 As String = Class1.GetMustahsilSablonNO(OBVAVOSettings.DiaFirmaNo, OBVAVOSettings.DiaDonemNo)
             ' These values are inserted without quotes, as are the header store and branch keys,
